@@ -708,6 +708,16 @@ namespace site_bank {
             this.filltext();
         }
 
+        private void ListBox_Click(object sender, EventArgs e) {
+            // Mono raises Click before BS.Position follows the new selection, so it is set here.
+            this.BS.Position = this.ListBox1.SelectedIndex;
+            this.filltext();
+        }
+
+        private void Button6_Click(object sender, EventArgs e) {
+            Process.Start(this.Label7.Text);
+        }
+
         private void Button2_Click(object sender, EventArgs e) {
             // The application ends at once, without any further handling in this form.
             ProjectData.EndApp();
@@ -834,7 +844,7 @@ namespace site_bank {
         private void Button1_Click(object sender, EventArgs e) {
             // The shared default instance of AboutBox1 is shown modeless, so repeated clicks reuse
             // the same form.
-            site_bank.My.MyProject.Forms.AboutBox1.Show();
+            My.MyProject.Forms.AboutBox1.Show();
         }
     }
 }

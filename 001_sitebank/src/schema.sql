@@ -1,0 +1,1 @@
+CREATE TABLE data (part TEXT, name TEXT, des TEXT, link TEXT);
