@@ -735,9 +735,9 @@ namespace site_bank {
                 this.Button3.Text = "حفظ";
             } else if (Operators.CompareString(this.Button3.Text, "حفظ", false) == 0) {
                 // The plain & evaluates all four tests. Saving requires TextBox3, TextBox4,
-                // TextBox5 and ComboBox1 to be non-empty. A text made only of spaces counts as
+                // TextBox5 and ComboBox2 to be non-empty. A text made only of spaces counts as
                 // filled.
-                if (!((((Operators.CompareString(this.TextBox3.Text, "", false) != 0) & (Operators.CompareString(this.TextBox4.Text, "", false) != 0)) & (Operators.CompareString(this.TextBox5.Text, "", false) != 0)) & (Operators.CompareString(this.ComboBox1.Text, "", false) != 0))) {
+                if (!((((Operators.CompareString(this.TextBox3.Text, "", false) != 0) & (Operators.CompareString(this.TextBox4.Text, "", false) != 0)) & (Operators.CompareString(this.TextBox5.Text, "", false) != 0)) & (Operators.CompareString(this.ComboBox2.Text, "", false) != 0))) {
                     Interaction.MsgBox("لم تدخل كل المعلومات", MsgBoxStyle.OkOnly, null);
                     // The form stays in save mode so the user can complete the fields and click
                     // again.

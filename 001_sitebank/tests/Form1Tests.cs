@@ -169,6 +169,20 @@ namespace site_bank.Tests {
         }
 
         [Fact]
+        public void AddWithoutACategoryAsksForAllFieldsAndStaysInSaveMode() {
+            using (Form1 form = Browse(3, A)) {
+                Click(form, "Button3");
+                Find<TextBox>(form, "TextBox3").Text = B[1];
+                Find<TextBox>(form, "TextBox4").Text = B[2];
+                Find<TextBox>(form, "TextBox5").Text = B[3];
+                Find<ComboBox>(form, "ComboBox2").Text = "";
+                Assert.Equal(new[] { "لم تدخل كل المعلومات" }, Click(form, "Button3"));
+                Assert.Equal("حفظ", Find<Button>(form, "Button3").Text);
+                Assert.Equal(new[] { A }, Sql("select part, name, des, link from data"));
+            }
+        }
+
+        [Fact]
         public void EditChangesCategoryDescriptionAndLinkOfTheNamedSite() {
             using (Form1 form = Browse(3, A, B)) {
                 Find<ComboBox>(form, "ComboBox2").SelectedIndex = 5;
