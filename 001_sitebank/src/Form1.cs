@@ -771,6 +771,7 @@ namespace site_bank {
                         ProjectData.SetProjectError(exception1);
                         OleDbException except = exception1;
                         MessageBox.Show(except.Message);
+                        this.conn.Close();
                         ProjectData.ClearProjectError();
                     }
                 }
@@ -805,6 +806,7 @@ namespace site_bank {
                 ProjectData.SetProjectError(exception1);
                 OleDbException except = exception1;
                 MessageBox.Show(except.Message);
+                this.conn.Close();
                 ProjectData.ClearProjectError();
             }
         }
@@ -836,6 +838,7 @@ namespace site_bank {
                     ProjectData.SetProjectError(exception1);
                     OleDbException except = exception1;
                     MessageBox.Show(except.Message);
+                    this.conn.Close();
                     ProjectData.ClearProjectError();
                 }
             }

@@ -211,6 +211,11 @@ namespace site_bank.Tests {
                 Sql("drop table data");
                 List<string> texts = Click(form, "Button4");
                 Assert.Contains("no such table: data", Assert.Single(texts));
+                // The failed command leaves the connection closed, so browsing goes on.
+                Sql(File.ReadAllText(Path.Combine(Application.StartupPath, "schema.sql")));
+                Sql("insert into data (part,name,des,link) values (?,?,?,?)", C);
+                Find<ComboBox>(form, "ComboBox1").SelectedIndex = 5;
+                Assert.Equal(new[] { "موقع ج" }, Names(form));
             }
         }
 
