@@ -23,13 +23,18 @@ namespace site_bank.Tests {
 
         static Form1 Open(params string[][] sites) {
             File.Delete(DataFile);
+            CreateData(sites);
+            var form = new Form1();
+            form.Show();
+            return form;
+        }
+
+        // Creates the "data" table from the program's schema, holding the given sites.
+        static void CreateData(params string[][] sites) {
             Sql(File.ReadAllText(Path.Combine(Application.StartupPath, "schema.sql")));
             foreach (string[] site in sites) {
                 Sql("insert into data (part,name,des,link) values (?,?,?,?)", site);
             }
-            var form = new Form1();
-            form.Show();
-            return form;
         }
 
         static List<string[]> Sql(string sql, params string[] values) {
@@ -212,8 +217,7 @@ namespace site_bank.Tests {
                 List<string> texts = Click(form, "Button4");
                 Assert.Contains("no such table: data", Assert.Single(texts));
                 // The failed command leaves the connection closed, so browsing goes on.
-                Sql(File.ReadAllText(Path.Combine(Application.StartupPath, "schema.sql")));
-                Sql("insert into data (part,name,des,link) values (?,?,?,?)", C);
+                CreateData(C);
                 Find<ComboBox>(form, "ComboBox1").SelectedIndex = 5;
                 Assert.Equal(new[] { "موقع ج" }, Names(form));
             }
