@@ -366,9 +366,8 @@ namespace site_bank {
                 this.TextBox3.Text = this.ds.Tables["data"].Rows[this.BS.Position]["name"].ToString();
                 this.TextBox4.Text = this.ds.Tables["data"].Rows[this.BS.Position]["des"].ToString();
                 this.TextBox5.Text = this.ds.Tables["data"].Rows[this.BS.Position]["link"].ToString();
-            } catch (Exception exception1) {
-                ProjectData.SetProjectError(exception1);
-                Exception ex = exception1;
+            } catch (Exception ex) {
+                ProjectData.SetProjectError(ex);
                 ProjectData.ClearProjectError();
             }
         }
@@ -767,9 +766,8 @@ namespace site_bank {
                         // only if ComboBox2 names the same category.
                         this.filllistbox();
                         this.filltext();
-                    } catch (OleDbException exception1) {
-                        ProjectData.SetProjectError(exception1);
-                        OleDbException except = exception1;
+                    } catch (OleDbException except) {
+                        ProjectData.SetProjectError(except);
                         MessageBox.Show(except.Message);
                         this.conn.Close();
                         ProjectData.ClearProjectError();
@@ -802,9 +800,8 @@ namespace site_bank {
                 Interaction.MsgBox("تم التعديل بنجاح", MsgBoxStyle.OkOnly, null);
                 this.filllistbox();
                 this.filltext();
-            } catch (OleDbException exception1) {
-                ProjectData.SetProjectError(exception1);
-                OleDbException except = exception1;
+            } catch (OleDbException except) {
+                ProjectData.SetProjectError(except);
                 MessageBox.Show(except.Message);
                 this.conn.Close();
                 ProjectData.ClearProjectError();
@@ -834,9 +831,8 @@ namespace site_bank {
                     // category is now empty, filltext fails silently and the deleted entry's text
                     // stays visible in the boxes.
                     this.filltext();
-                } catch (OleDbException exception1) {
-                    ProjectData.SetProjectError(exception1);
-                    OleDbException except = exception1;
+                } catch (OleDbException except) {
+                    ProjectData.SetProjectError(except);
                     MessageBox.Show(except.Message);
                     this.conn.Close();
                     ProjectData.ClearProjectError();
